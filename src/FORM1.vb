@@ -547,7 +547,7 @@ Public Class Form1
             pb1.Visible = False
             pb1.Image = Nothing
             pb1.SizeMode = PictureBoxSizeMode.Zoom
-            Dim bmpPicture As New Bitmap(strPictures(intCurrentPicture))
+            Dim bmpPicture As New Bitmap(IO.Path.GetFullPath(strPictures(intCurrentPicture)))
             pb1.Image = bmpPicture
             bmpPicture = Nothing
             pb1.SendToBack()

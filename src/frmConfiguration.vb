@@ -221,7 +221,7 @@ Public Class frmConfiguration
 
             If ofd1.ShowDialog() = DialogResult.OK Then
                 Dim strParts() As String
-                strParts = Split(ofd1.FileName, "\")
+                strParts = Split(ofd1.FileName, IO.Path.DirectorySeparatorChar)
                 strNewFile = strParts(strParts.Length - 1)
                 ' Duplicates are matched by file name alone, against pictures and movies alike.
                 If System.IO.File.Exists(glbStorageFolder & "\Pictures\" & strNewFile) Then
@@ -338,7 +338,7 @@ Public Class frmConfiguration
 
             If ofd1.ShowDialog() = DialogResult.OK Then
                 Dim strParts() As String
-                strParts = Split(ofd1.FileName, "\")
+                strParts = Split(ofd1.FileName, IO.Path.DirectorySeparatorChar)
                 strNewFile = strParts(strParts.Length - 1)
                 If System.IO.File.Exists(glbStorageFolder & "\Pictures\" & strNewFile) Then
                     MsgBox("File already exists in table")
