@@ -79,7 +79,6 @@ Public Class Form1
 
                 'save default value as it did not exist
                 SaveSetting(strTemp, "Config", "Folder", glbStorageFolder)
-                blnCopyOK = True
             End If
         Else
             'Key folder set so check permissions to create files
@@ -125,8 +124,9 @@ Public Class Form1
         'Build Buttons
         SetupScreen()
         
-        ' Clears the picture loaded by SetupScreen and rewinds the index, so the first Start shows
-        ' the first picture.
+        ' Clears and releases the picture loaded by SetupScreen and rewinds the index, so the first
+        ' Start shows the first picture.
+        If pb1.Image IsNot Nothing Then pb1.Image.Dispose()
         pb1.Image = Nothing
         intCurrentPicture = 0
     End Sub
@@ -459,8 +459,8 @@ Public Class Form1
                         strMovieType = "avi"
                     ElseIf File.Exists(strMoviename & "mpe") = True Then
                         strMovieType = "mpe"
-                    ElseIf File.Exists(strMoviename & "peg") = True Then
-                        strMovieType = "peg"
+                    ElseIf File.Exists(strMoviename & "mpeg") = True Then
+                        strMovieType = "mpeg"
                     ElseIf File.Exists(strMoviename & "mpg") = True Then
                         strMovieType = "mpg"
                     End If
@@ -545,6 +545,8 @@ Public Class Form1
             ' SendToBack keeps the picture under the tiles inside gbButtons.
             gbButtons.Visible = False
             pb1.Visible = False
+            ' The last picture is released so its file is not kept open.
+            If pb1.Image IsNot Nothing Then pb1.Image.Dispose()
             pb1.Image = Nothing
             pb1.SizeMode = PictureBoxSizeMode.Zoom
             Dim bmpPicture As New Bitmap(IO.Path.GetFullPath(strPictures(intCurrentPicture)))
@@ -598,9 +600,9 @@ Public Class Form1
             strLogResults = "N"
         End If
         ' Six comma-separated fields: mode Y/N, ARGB colour, squares across, coloured squares,
-        ' seconds, log Y/N. Update_Default_Settings requires exactly six, so a comma in txtSeconds
-        ' gets the file deleted on the next read.
-        SW.Write(strTemp & "," & btnUseColor.Tag & "," & nudSquares.Value & "," & nudColorSquares.Value & "," & txtSeconds.Text & "," & strLogResults)
+        ' seconds, log Y/N. Update_Default_Settings requires exactly six, so the seconds are
+        ' written with a "." decimal point, never a decimal comma.
+        SW.Write(strTemp & "," & btnUseColor.Tag & "," & nudSquares.Value & "," & nudColorSquares.Value & "," & txtSeconds.Text.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".") & "," & strLogResults)
 
 
         SW.Flush()
@@ -682,7 +684,7 @@ Public Class Form1
                 btnUseColor.BackColor = c
                 nudSquares.Value = strArray2(2)
                 nudColorSquares.Value = strArray2(3)
-                txtSeconds.Text = strArray2(4)
+                txtSeconds.Text = strArray2(4).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
                 If strArray2(5) = "Y" Then
                     blnLogResults = True
                 Else

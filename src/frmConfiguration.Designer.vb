@@ -309,7 +309,7 @@ Partial Class frmConfiguration
         '
         'DataGridViewTextBoxColumn1
         '
-        Me.DataGridViewTextBoxColumn1.HeaderText = "Movie (.wmv, .avi, .mpe, .peg, .mpg)"
+        Me.DataGridViewTextBoxColumn1.HeaderText = "Movie (.wmv, .avi, .mpe, .mpeg, .mpg)"
         Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
         Me.DataGridViewTextBoxColumn1.Width = 300
         '

@@ -61,7 +61,7 @@ Public Class frmConfiguration
                 ' Pictures and movies share the Pictures folder; this extension list has to match
                 ' the movie filter in btnAddMovie_Click.
                 If LCase(fi.Extension) = ".wmv" Or LCase(fi.Extension) = ".avi" Or LCase(fi.Extension) = ".mpe" _
-                     Or LCase(fi.Extension) = ".peg" Or LCase(fi.Extension) = ".mpg" Then
+                     Or LCase(fi.Extension) = ".mpeg" Or LCase(fi.Extension) = ".mpg" Then
                     If x > 99 Then
                         MsgBox("Only allows for 100 movies")
                         Exit For
@@ -92,11 +92,12 @@ Public Class frmConfiguration
             ' of the load.
             Dim colorTemp As Color = Color.FromArgb(btnUseColor.Tag)
             btnUseColor.BackColor = colorTemp
-            ' CDec throws on text that is not a number. A value outside the control's range also
-            ' throws (1-25 squares, 1-25 coloured squares, 1-30 seconds).
+            ' CDec and Decimal.Parse throw on text that is not a number. A value outside the control's
+            ' range also throws (1-25 squares, 1-25 coloured squares, 1-30 seconds). The seconds have
+            ' a "." decimal point whatever the culture, as a comma would add a field.
             nudSquares.Value = CDec(strParts(2))
             nudColorSquares.Value = CDec(strParts(3))
-            nudSeconds.Value = CDec(strParts(4))
+            nudSeconds.Value = Decimal.Parse(strParts(4), Globalization.CultureInfo.InvariantCulture)
             If strParts(5) = "Y" Then
                 ' The global is set as soon as the screen loads, even if Cancel is pressed
                 ' afterwards.
@@ -197,7 +198,7 @@ Public Class frmConfiguration
         Try
             Dim sw As New System.IO.StreamWriter(glbStorageFolder & "\Data\SAG1_Setup.txt", False)
             ' No newline is written; Load reads only the first line.
-            sw.Write(strUseColorsOnly & "," & btnUseColor.Tag & "," & nudSquares.Value & "," & nudColorSquares.Value & "," & nudSeconds.Value & "," & strLogResults)
+            sw.Write(strUseColorsOnly & "," & btnUseColor.Tag & "," & nudSquares.Value & "," & nudColorSquares.Value & "," & nudSeconds.Value.ToString(Globalization.CultureInfo.InvariantCulture) & "," & strLogResults)
             sw.Flush()
             sw.Close()
             ' Runs only if the setup file was written. If that write fails, the registry keeps the
@@ -324,7 +325,7 @@ Public Class frmConfiguration
     Private Sub btnAddMovie_Click(sender As Object, e As EventArgs) Handles btnAddMovie.Click
         Try
             Dim strNewFile As String = ""
-            ofd1.Filter = "(Movie Files)(*.wmv)|*.wmv|(*.avi)|*.avi|(*.mpe)|*.mpe|(*.peg)|*.peg|(*.mpg)|*.mpg"
+            ofd1.Filter = "(Movie Files)(*.wmv)|*.wmv|(*.avi)|*.avi|(*.mpe)|*.mpe|(*.mpeg)|*.mpeg|(*.mpg)|*.mpg"
             ofd1.Multiselect = False
             ofd1.Title = "Select Movie"
             ofd1.FileName = ""

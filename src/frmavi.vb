@@ -43,8 +43,9 @@ Public Class frmavi
     ''' <summary>
     ''' Reached from Escape, the Stopped state and Closing, and Me.Close raises Closing again, so
     ''' this can run again after the player is cleared; the empty Catch absorbs that failure.
+    ''' From Closing the form is already closing, so it is neither closed nor disposed here.
     ''' </summary>
-    Private Sub Get_Out()
+    Private Sub Get_Out(Optional ByVal blnClosing As Boolean = False)
         Try
             AxWindowsMediaPlayer1.URL = Nothing
             AxWindowsMediaPlayer1.Ctlcontrols.stop()
@@ -54,6 +55,7 @@ Public Class frmavi
             Passduration = Nothing
             PassScreenID = Nothing
             blnOneTime = Nothing
+            If blnClosing Then Exit Sub
             Me.Close()
             Me.Dispose()
             GC.Collect()
@@ -67,8 +69,8 @@ Public Class frmavi
         Try
             Select Case e.newState
                 Case WMPLib.WMPPlayState.wmppsStopped
-                    Get_Out()
-                    Me.Close()
+                    ' Posted, so the player and form are not disposed inside the player's own event.
+                    Me.BeginInvoke(New MethodInvoker(Sub() Get_Out()))
                     Exit Sub
                 ' Ready and Buffering are ignored so the window is not shown before frames play.
                 Case WMPLib.WMPPlayState.wmppsReady
@@ -101,7 +103,7 @@ Public Class frmavi
         Me.WindowState = FormWindowState.Maximized
     End Sub
     Private Sub frmavi_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Get_Out()
+        Get_Out(True)
     End Sub
 
 

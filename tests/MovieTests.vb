@@ -44,4 +44,22 @@ Public Class MovieTests
             Assert.StartsWith("Congratulations", boxes.Seen.Single())
         End Using
     End Sub
+
+    <Theory, InlineData(True), InlineData(False)>
+    Public Sub TheMovieEndingOrItsCloseBoxClosesTheWindowOutsideTheirOwnEvents(blnMovieEnds As Boolean)
+        File.WriteAllText(WorkFile("cat.avi"), "movie")
+        Dim movie As New frmavi(WorkFile("cat.avi"))
+        Dim events As New List(Of String)
+        Using New ModalAnswers(
+            Sub(box)
+                Dim player = movie.AxWindowsMediaPlayer1
+                AddHandler player.PlayStateChange, Sub() events.Add("player event, player disposed: " & player.IsDisposed)
+                AddHandler movie.FormClosed, Sub() events.Add("closed, form disposed: " & movie.IsDisposed)
+                If blnMovieEnds Then player.Ctlcontrols.stop() Else movie.Close()
+            End Sub)
+            movie.ShowDialog()
+        End Using
+        Assert.Equal({"player event, player disposed: False", "closed, form disposed: False"}, events)
+        Assert.Null(movie.AxWindowsMediaPlayer1)
+    End Sub
 End Class

@@ -95,6 +95,34 @@ Public Class PlayTests
     End Sub
 
     <Fact>
+    Public Sub SecondsWithADecimalCommaKeepTheSetupFileThroughTheNextStartAndConfiguration()
+        Dim oldCulture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim game = StartGame()
+            game.txtSeconds.Text = "2,5"
+            game.btnStart.PerformClick()
+            Assert.Equal(2500, game.tmrTooLong.Interval)
+            game.btnStop.PerformClick()
+            Assert.EndsWith(",2.5,N", File.ReadAllText(WorkFile("Data", "SAG1_Setup.txt")))
+
+            Using boxes As New ModalAnswers(
+                Sub(box)
+                    Assert.Equal(2.5D, CType(box, frmConfiguration).nudSeconds.Value)
+                    CType(box, frmConfiguration).btnOK.PerformClick()
+                End Sub)
+                Dim again = StartGame()
+                Assert.Equal("2,5", again.txtSeconds.Text)
+                again.ConfigurationToolStripMenuItem.PerformClick()
+                Assert.Equal({"frmConfiguration"}, boxes.Seen)
+            End Using
+            Assert.Equal(6, File.ReadAllText(WorkFile("Data", "SAG1_Setup.txt")).Split(","c).Length)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oldCulture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ASetupFileOfTheWrongShapeIsDeletedWithAMessage()
         WriteSetup("Y,-16711681,4")
 

@@ -17,7 +17,12 @@ Public Class StartTests
         ' The default folder is a Windows path, which here lands under the current folder.
         Environment.CurrentDirectory = WorkFolder
         Try
-            StartGame()
+            ' Under Mono the test write into that folder fails, so the work folder is asked for.
+            Using boxes As New ModalAnswers(Sub(box) ModalAnswers.Click(box, "OK"), Sub(box) CType(box, frmConfiguration).btnCancel.PerformClick())
+                StartGame()
+                Assert.Equal({"Default work folder does not have permissions to store files." & vbCrLf &
+                              "Setup location for work folder using the configuration.", "frmConfiguration"}, boxes.Seen)
+            End Using
 
             Assert.Equal("c:\ProgramData\SimpleGame1", GetSetting(DecodeProductCode(glbProductCode), "Config", "Folder", "*"))
             For Each strFolder In {"Backup", "Pictures", "Data"}
