@@ -338,12 +338,12 @@ Public Class Form1
             For Each ctl As Control In gbButtons.Controls
                 If TypeOf ctl Is System.Windows.Forms.Button Then
                     If ctl.Name.StartsWith("btnGame") Then
-                        Dim strNumber As Integer = ctl.Name.Replace("btnGame", "")
+                        Dim intNumber As Integer = ctl.Name.Replace("btnGame", "")
                         ' A 0 slot or an already-used number hides the tile, so only the numbers
                         ' still to click stay on screen.
-                        If intArray(strNumber) > intLastNumber Then
+                        If intArray(intNumber) > intLastNumber Then
                             ctl.BackColor = btnUseColor.BackColor
-                            ctl.Text = intArray(strNumber)
+                            ctl.Text = intArray(intNumber)
                             ' Grids over 100 tiles (11 across and up) use the smaller font so
                             ' numbers fit.
                             If intTotalButtons > 100 Then
@@ -406,9 +406,9 @@ Public Class Form1
             Else
                 Dim btn As Button = sender
                 If btn.Name.StartsWith("btnGame") Then
-                    Dim strNumber As Integer = btn.Name.Replace("btnGame", "")
-                    If intArray(strNumber) <> 0 Then
-                        If intArray(strNumber) = intLastNumber + 1 Then
+                    Dim intNumber As Integer = btn.Name.Replace("btnGame", "")
+                    If intArray(intNumber) <> 0 Then
+                        If intArray(intNumber) = intLastNumber + 1 Then
                             intLastNumber += 1
                             btn.Visible = False
                             btn.BackColor = Color.White
